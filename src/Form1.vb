@@ -171,6 +171,10 @@ Public Class Form1
                     ' 表示切取領域サイズ取得
                     span_pw = (Me.Panel1.Width - Me.Panel1.ClientRectangle.Width)
                     span_ph = (Me.Panel1.Height - Me.Panel1.ClientRectangle.Height)
+                    ' Mono's Panel keeps its full ClientRectangle with its scroll bars shown, so the
+                    ' measure gives 0 there: the scroll bar sizes stand in for it.
+                    If span_pw = 0 Then span_pw = SystemInformation.VerticalScrollBarWidth
+                    If span_ph = 0 Then span_ph = SystemInformation.HorizontalScrollBarHeight
                     '全体サイズに加算
                     span_w += span_pw
                     span_h += span_ph
