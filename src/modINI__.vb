@@ -8,13 +8,13 @@ Imports System.IO
 ''' </summary>
 Module modINI関係
 
-    <DllImport("kernel32.dll", CharSet:=CharSet.Auto, SetLastError:=True)>
+    <DllImport("kernel32.dll", CharSet:=CharSet.Unicode, SetLastError:=True)>
     Public Function WritePrivateProfileString(ByVal lpAppName As String,
                                               ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) _
     As Boolean
     End Function
 
-    <DllImport("kernel32.dll", CharSet:=CharSet.Auto, SetLastError:=True)>
+    <DllImport("kernel32.dll", CharSet:=CharSet.Unicode, SetLastError:=True)>
     Public Function GetPrivateProfileString(ByVal lpAppName As String, ByVal lpKeyName As String,
                                             ByVal lpDefault As String, ByVal lpReturnedString As String,
                                             ByVal nSize As Integer, ByVal lpFileName As String) As Integer
