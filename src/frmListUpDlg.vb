@@ -448,6 +448,8 @@ L0:
         End Try
 
 
+        ' Mono's Form ignores a close while it is disabled.
+        Me.Enabled = True
         Me.Close()
 
     End Sub
