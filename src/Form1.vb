@@ -269,6 +269,9 @@ False_GO:
                 Using fs As New System.IO.FileStream(StartPncFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
                     Me.Moto_Image = New System.Drawing.Bitmap(fs)
                 End Using
+                ' Mono's Bitmap takes a stream that holds no image without an error and fails only
+                ' when the image is used: measuring it here brings that error into this Try.
+                Me.Moto_Image.GetBounds(GraphicsUnit.Pixel)
             Catch ex As Exception
                 ' A file that cannot be read as an image falls back to the open dialog.
                 GoTo Form_Get
@@ -292,6 +295,7 @@ Form_Get:
                         Using fs As New System.IO.FileStream(Moto_FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
                             Me.Moto_Image = New System.Drawing.Bitmap(fs)
                         End Using
+                        Me.Moto_Image.GetBounds(GraphicsUnit.Pixel)
 
                         ' 拡大縮小・表示位置初期化
                         Call Zoom_Span_Syokika_Sub()
@@ -478,7 +482,6 @@ No_Warikomi:
                 Case 3
                     Me.PictureBox1.Image.RotateFlip(System.Drawing.RotateFlipType.Rotate270FlipNone)
             End Select
-            Application.DoEvents()
             '                 反転処理
             Select Case img_Flip_Flg
                 Case 1
@@ -488,6 +491,9 @@ No_Warikomi:
                 Case 3
                     Me.PictureBox1.Image.RotateFlip(System.Drawing.RotateFlipType.RotateNoneFlipXY)
             End Select
+            ' Under Mono a flip of an image that has already been painted is lost, so the paint
+            ' waits until the flip is done.
+            Application.DoEvents()
             ' 表示されている部分の大きさを変更
             Me.PictureBox1.Width = Me.PictureBox1.Image.Width
             Me.PictureBox1.Height = Me.PictureBox1.Image.Height
