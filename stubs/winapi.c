@@ -2,7 +2,7 @@
  * Stand-in for the Windows DLL functions that the program calls, for Mono on Linux/X11.
  * It is not Windows: it holds only the called functions, doing their work on this host.
  *   kernel32: GetPrivateProfileStringW, WritePrivateProfileStringW (a real INI file, UTF-8)
- *   user32:   PrintWindow (the X11 window's pixels, drawn through libgdiplus),
+ *   user32:   PrintWindow (the X11 window's own pixels, drawn through libgdiplus),
  *             GetWindowLongA, SetWindowLongA (the value kept per window and index)
  * Built as libkernel32.so and libuser32.so by the README's commands.
  */
@@ -13,6 +13,7 @@
 #include <strings.h>
 #include <X11/Xlib.h>
 #include <X11/Xutil.h>
+#include <X11/extensions/Xcomposite.h>
 
 typedef uint16_t WCHAR;
 
@@ -218,6 +219,18 @@ extern int GdipDisposeImage(void *image);
 #define PixelFormat32bppARGB 0x0026200A
 
 static Display *display;
+
+/* Windows' PrintWindow draws the window itself, whatever lies over it. Here every top-level window
+ * is redirected to a pixmap of its own from the start, so that XGetImage reads the window's own
+ * pixels and not those of another window over it. */
+__attribute__((constructor)) static void redirect_windows(void)
+{
+    int event_base, error_base;
+    if (!getenv("DISPLAY") || !(display = XOpenDisplay(NULL))) return;
+    if (XCompositeQueryExtension(display, &event_base, &error_base))
+        XCompositeRedirectSubwindows(display, DefaultRootWindow(display), CompositeRedirectAutomatic);
+    XFlush(display);
+}
 
 int PrintWindow(unsigned long hWnd, void *hdcBlt, unsigned int nFlags)
 {
