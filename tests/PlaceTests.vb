@@ -1,0 +1,36 @@
+Public Class PlaceTests
+
+    <Fact>
+    Public Sub J3_zoom_and_margin_items_scale_and_move_the_image()
+        FreshSettings(MakeImage("place.png", 300, 500, Color.Red))
+        WithForm1(Sub(f)
+                      f.拡大ToolStripMenuItem.PerformClick()
+                      Assert.Equal(303, f.PictureBox1.Width)
+                      f.縮小ToolStripMenuItem.PerformClick()
+                      f.縮小ToolStripMenuItem.PerformClick()
+                      Assert.Equal(297, f.PictureBox1.Width)
+                      Assert.Equal("240x400 * 0.99", f.Text)
+                      f.左余白追加ToolStripMenuItem.PerformClick()
+                      f.上余白減少ToolStripMenuItem.PerformClick()
+                      Assert.Equal(New Point(1, -1), f.PictureBox1.Location)
+                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J3_a_typed_zoom_scales_the_image_and_one_outside_the_range_or_no_number_changes_nothing()
+        FreshSettings(MakeImage("place.png", 300, 500, Color.Red))
+        WithForm1(Sub(f)
+                      Typing("0.5")
+                      f.倍率指定ToolStripMenuItem.PerformClick()
+                      Assert.Equal(0.5!, zoom_Flg)
+                      Assert.Equal(New Size(150, 250), f.PictureBox1.Size)
+                      Typing("5")
+                      f.倍率指定ToolStripMenuItem.PerformClick()
+                      Typing("abc")
+                      f.倍率指定ToolStripMenuItem.PerformClick()
+                      Assert.Equal(0.5!, zoom_Flg)
+                      Assert.Equal(New Size(150, 250), f.PictureBox1.Size)
+                  End Sub)
+    End Sub
+
+End Class
