@@ -5,7 +5,6 @@ Public Class frmCancel
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         conver_Cancel_Flg = True
-        Button1.Enabled = False
     End Sub
 
 End Class
