@@ -185,6 +185,9 @@ Partial Class Form1
         'MenuStrip1
         '
         Me.MenuStrip1.Dock = System.Windows.Forms.DockStyle.None
+        ' Mono's menu font is 11 points, against 9 on Windows, which pushed the last menu out of a
+        ' 240-pixel frame.
+        Me.MenuStrip1.Font = New System.Drawing.Font(System.Drawing.SystemFonts.MenuFont.FontFamily, 9.0!)
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ファイルToolStripMenuItem, Me.拡大縮小ToolStripMenuItem, Me.領域指定ToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"

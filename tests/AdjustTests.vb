@@ -37,6 +37,8 @@ Public Class AdjustTests
         End Using
         FreshSettings(image)
         WithForm1(Sub(f)
+                      ' The menu that holds these items fits the default frame's menu bar.
+                      Assert.InRange(f.領域指定ToolStripMenuItem.Bounds.Right, 1, f.MenuStrip1.Parent.Width)
                       f.水平反転ToolStripMenuItem.PerformClick()
                       Assert.Equal(Color.Blue.ToArgb, Pixel(f, 10, 10).ToArgb)
                       f.右に90度ToolStripMenuItem.PerformClick()
