@@ -27,15 +27,7 @@ Public Class AdjustTests
 
     <Fact>
     Public Sub J4_rotation_and_flip_turn_the_picture_and_the_full_reset_undoes_them()
-        Dim image = MakeImage("turn.png", 300, 500, Color.Red)
-        Using bmp As New Bitmap(image)
-            Using g = Graphics.FromImage(bmp)
-                g.FillRectangle(Brushes.Blue, 150, 0, 150, 500)
-            End Using
-            image = image.Replace(".png", "-halves.png")
-            bmp.Save(image, Imaging.ImageFormat.Png)
-        End Using
-        FreshSettings(image)
+        FreshSettings(MakeImage("turn.png", 300, 500, Color.Red, New Rectangle(150, 0, 150, 500)))
         WithForm1(Sub(f)
                       ' The menu that holds these items fits the default frame's menu bar.
                       Assert.InRange(f.領域指定ToolStripMenuItem.Bounds.Right, 1, f.MenuStrip1.Parent.Width)

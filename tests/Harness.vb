@@ -144,12 +144,13 @@ Friend Module Harness
                    End Sub)
     End Sub
 
-    ''' <summary>A new image file of that size, filled with one colour.</summary>
-    Friend Function MakeImage(name As String, width As Integer, height As Integer, fill As Color) As String
+    ''' <summary>A new PNG file of that size, filled with one colour, with blue over blueArea.</summary>
+    Friend Function MakeImage(name As String, width As Integer, height As Integer, fill As Color, Optional blueArea As Rectangle = Nothing) As String
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "part-tests-" & Guid.NewGuid.ToString("N") & "-" & name)
         Using bmp As New Bitmap(width, height), g = Graphics.FromImage(bmp)
             g.Clear(fill)
-            bmp.Save(path, If(path.EndsWith(".png"), Imaging.ImageFormat.Png, Imaging.ImageFormat.Jpeg))
+            g.FillRectangle(Brushes.Blue, blueArea)
+            bmp.Save(path, Imaging.ImageFormat.Png)
         End Using
         Return path
     End Function

@@ -2,13 +2,7 @@ Public Class OverlayTests
 
     <Fact>
     Public Sub J6_pixels_in_the_chosen_range_show_the_overlay_picture_and_the_others_keep_their_colour()
-        Dim image = MakeImage("overlay.png", 100, 100, Color.Red)
-        Using bmp As New Bitmap(image), g = Graphics.FromImage(bmp)
-            g.FillRectangle(Brushes.Blue, 50, 0, 50, 100)
-            image = image.Replace(".png", "-halves.png")
-            bmp.Save(image, Imaging.ImageFormat.Png)
-        End Using
-        FreshSettings(image)
+        FreshSettings(MakeImage("overlay.png", 100, 100, Color.Red, New Rectangle(50, 0, 50, 100)))
         Dim overlay As Color
         Using placeholder = Global.画像を部分的に切り抜くソフト.My.Resources.下地データ_透過_
             overlay = placeholder.GetPixel(0, 0)

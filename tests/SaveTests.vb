@@ -2,13 +2,7 @@ Public Class SaveTests
 
     ''' <summary>A 300×500 red image with a blue 50×50 square at its top left corner.</summary>
     Private Shared Function MarkedImage() As String
-        Dim image = MakeImage("save.png", 300, 500, Color.Red)
-        Dim marked = image.Replace(".png", "-marked.png")
-        Using bmp As New Bitmap(image), g = Graphics.FromImage(bmp)
-            g.FillRectangle(Brushes.Blue, 0, 0, 50, 50)
-            bmp.Save(marked, Imaging.ImageFormat.Png)
-        End Using
-        Return marked
+        Return MakeImage("save.png", 300, 500, Color.Red, New Rectangle(0, 0, 50, 50))
     End Function
 
     Private Shared Function FileNames(folder As String) As String()
