@@ -31,16 +31,13 @@ Module mod画像明度調整用
          New Single() {0, 0, 1, 0, 0}, _
          New Single() {0, 0, 0, 1, 0}, _
          New Single() {brightness_rate, brightness_rate, brightness_rate, 0, 1}})
-        'ImageAttributesオブジェクトの作成
-        Dim ia As ImageAttributes = New ImageAttributes
-        'ColorMatrixを設定する
-        ia.SetColorMatrix(mat)
         '図の描画
         g.DrawImage(img, _
                  New Rectangle(0, 0, img.Width, img.Height), _
-                 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ia)
+                 0, 0, img.Width, img.Height, GraphicsUnit.Pixel)
         '後始末
         g.Dispose()
+        ApplyColorMatrix(canvas, mat)
 
         Return canvas
 
@@ -72,23 +69,41 @@ Module mod画像明度調整用
                  New Single() {0, 0, v, 0, 0}, _
                  New Single() {0, 0, 0, 1, 0}, _
                  New Single() {t, t, t, 0, 1}})
-        'ImageAttributesオブジェクトの作成
-        Dim ia As System.Drawing.Imaging.ImageAttributes = New System.Drawing.Imaging.ImageAttributes
-
-        'ColorMatrixを設定する
-        ia.SetColorMatrix(mat)
-
         '図の描画
         g.DrawImage(img, _
                  New Rectangle(0, 0, img.Width, img.Height), _
-                 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ia)
+                 0, 0, img.Width, img.Height, GraphicsUnit.Pixel)
 
         '後始末
         g.Dispose()
+        ApplyColorMatrix(canvas, mat)
 
         Return canvas
 
     End Function
+
+    ''' <summary>
+    ''' Applies mat's scale (its diagonal) and offset row to each RGB channel of img in place, each
+    ''' result clamped to 0-255 as Windows' GDI+ does. It is not drawn through an ImageAttributes
+    ''' because libgdiplus (Mono) wraps results below 0 instead of clamping them: 0 - 5 gives 251.
+    ''' </summary>
+    Private Sub ApplyColorMatrix(img As Bitmap, mat As ColorMatrix)
+        ' 画素の並びは B, G, R, A、行列の行と列は R, G, B, A の順
+        Dim table(2, 255) As Byte
+        For i As Integer = 0 To 2
+            For c As Integer = 0 To 255
+                table(i, c) = CByte(Math.Max(0.0F, Math.Min(255.0F, c * mat(2 - i, 2 - i) + mat(4, 2 - i) * 255.0F)))
+            Next
+        Next
+        Dim data As BitmapData = img.LockBits(New Rectangle(0, 0, img.Width, img.Height), ImageLockMode.ReadWrite, PixelFormat.Format32bppArgb)
+        Dim px(data.Stride * data.Height - 1) As Byte
+        Runtime.InteropServices.Marshal.Copy(data.Scan0, px, 0, px.Length)
+        For p As Integer = 0 To px.Length - 1
+            If p Mod 4 <> 3 Then px(p) = table(p Mod 4, px(p))
+        Next
+        Runtime.InteropServices.Marshal.Copy(px, 0, data.Scan0, px.Length)
+        img.UnlockBits(data)
+    End Sub
 
     ''' <summary>
     ''' Clamps the flag to 0-4 and checks only the matching one of the five menu items.

@@ -26,6 +26,21 @@ Public Class AdjustTests
     End Sub
 
     <Fact>
+    Public Sub J4_darkening_and_more_contrast_keep_a_channel_at_0_at_0()
+        FreshSettings(MakeImage("green.png", 100, 100, Color.FromArgb(0, 128, 0)))
+        WithForm1(Sub(f)
+                      f.画像を暗くするToolStripMenuItem.PerformClick()
+                      Assert.Equal(Color.FromArgb(0, 127, 0).ToArgb, Pixel(f, 5, 5).ToArgb)
+                      Reply(DialogResult.Yes)
+                      f.明るさリセットToolStripMenuItem.PerformClick()
+                      For i = 1 To 4
+                          f.コントラストを上げるToolStripMenuItem.PerformClick()
+                      Next
+                      Assert.Equal({0, 0}, {CInt(Pixel(f, 5, 5).R), CInt(Pixel(f, 5, 5).B)})
+                  End Sub)
+    End Sub
+
+    <Fact>
     Public Sub J4_rotation_and_flip_turn_the_picture_and_the_full_reset_undoes_them()
         FreshSettings(MakeImage("turn.png", 300, 500, Color.Red, New Rectangle(150, 0, 150, 500)))
         WithForm1(Sub(f)
