@@ -736,6 +736,9 @@ Partial Class Form1
         '
         'StatusStrip1
         '
+        ' Mono's tool-strip font is larger than Windows' 9 points, which cut the file name off the
+        ' status bar of a 240-pixel frame.
+        Me.StatusStrip1.Font = New System.Drawing.Font(System.Drawing.SystemFonts.MenuFont.FontFamily, 9.0!)
         Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel1})
         Me.StatusStrip1.Location = New System.Drawing.Point(0, 354)
         Me.StatusStrip1.Name = "StatusStrip1"
