@@ -372,10 +372,11 @@ No_Warikomi:
             Case Keys.Space '倍率指定
                 Dim zoomscale As Single
                 ' The prompt is filled with the current zoom as "0.00". Text that does not parse,
-                ' or a value outside 0.01..4, leaves the zoom unchanged and skips the redraw.
+                ' or a value outside 0.01..4, leaves the zoom unchanged and skips the redraw. The
+                ' lower end is a Single, as the typed value is: 0.01 as a Double is above 0.01!.
                 If (Single.TryParse(InputBox_Show("0.01～4.00の間の半角数値で、倍率を入力してください", "倍率指定", zoom_Flg.ToString("0.00")), zoomscale)) Then
                     '倍率を0.01～4の範囲で設定
-                    If (zoomscale >= 0.01) AndAlso (zoomscale <= 4) Then zoom_Flg = zoomscale Else GoTo KeyDown_End
+                    If (zoomscale >= 0.01F) AndAlso (zoomscale <= 4) Then zoom_Flg = zoomscale Else GoTo KeyDown_End
                 Else
                     GoTo KeyDown_End
                 End If
@@ -421,8 +422,9 @@ No_Warikomi:
             ' 処理強制停止キー入力を有効にするため
             Application.DoEvents()
             ' 縮小後の大きさ取得
-            Dim zoom_Width As Integer = CType((Me.Moto_Image.Width * zoom_Flg), Integer)
-            Dim zoom_Height As Integer = CType((Me.Moto_Image.Height * zoom_Flg), Integer)
+            ' A bitmap needs at least 1 pixel a side, however far a small image is zoomed down.
+            Dim zoom_Width As Integer = Math.Max(1, CType((Me.Moto_Image.Width * zoom_Flg), Integer))
+            Dim zoom_Height As Integer = Math.Max(1, CType((Me.Moto_Image.Height * zoom_Flg), Integer))
             ' 縮小画像ロード
             Dim New_size As New System.Drawing.Bitmap(zoom_Width, zoom_Height)
             ' 縮小画像にリサイズ

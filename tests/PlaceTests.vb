@@ -33,4 +33,18 @@ Public Class PlaceTests
                   End Sub)
     End Sub
 
+    <Fact>
+    Public Sub J3_a_small_image_zoomed_down_to_0_01_keeps_one_pixel_and_zooms_back()
+        FreshSettings(MakeImage("small.png", 20, 20, Color.Red))
+        WithForm1(Sub(f)
+                      Typing("0.01")
+                      f.倍率指定ToolStripMenuItem.PerformClick()
+                      Assert.Equal(0.01!, zoom_Flg)
+                      Assert.Equal(New Size(1, 1), f.PictureBox1.Size)
+                      Typing("1")
+                      f.倍率指定ToolStripMenuItem.PerformClick()
+                      Assert.Equal(New Size(20, 20), f.PictureBox1.Size)
+                  End Sub)
+    End Sub
+
 End Class
