@@ -1124,7 +1124,7 @@ Return_Col:
     Private Sub 現在同じ条件ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 現在同じ条件ToolStripMenuItem.Click
         ' 出力先フォルダの存在確認
         If Not (System.IO.Directory.Exists(Output_Path)) Then
-            If (sender.Equals(Me.画像の取得ToolStripMenuItem)) Then
+            If (sender.Equals(Me.現在同じ条件ToolStripMenuItem)) Then
                 MessageBox.Show("出力先に指定されているフォルダ" & Environment.NewLine & Output_Path & Environment.NewLine & "は、存在しません。出力先を変更してください", "出力先の指定が不正", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Call 出力先フォルダの指定ToolStripMenuItem_Click(Nothing, Nothing)
                 Exit Sub

@@ -227,6 +227,8 @@ L0:
                 Me.Enabled = False
                 Application.DoEvents()
 
+                ' The previous preview is disposed first, which also lets go of its file.
+                If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose() : PictureBox1.Image = Nothing
                 Try
                     ' FromFile keeps the file open until the image is disposed. List_Label(True)
                     ' disposes it.
@@ -249,7 +251,7 @@ L0:
         Using ofd As New OpenFileDialog
 
             With ofd
-                .Filter = "画像ファイル|*.jpg;*.bmp;*.gif;*.png"
+                .Filter = "画像ファイル|*.jpg;*.jpeg;*.bmp;*.gif;*.png"
 
                 .Multiselect = True
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -412,9 +414,9 @@ L0:
                 conver_List_Items = New ArrayList
                 conver_List_Items.AddRange(ListBox1.Items)
 
-                ' Answering No leaves the dialog open. The next click resets conver_List_Items at
-                ' the top.
-                If MessageBox.Show("連続切り抜き処理を開始します。" & Environment.NewLine & "よろしいですか？", "開始の確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
+                ' Answering No leaves the dialog open and conver_List_Items Nothing again, so that
+                ' closing the window afterwards starts nothing.
+                If MessageBox.Show("連続切り抜き処理を開始します。" & Environment.NewLine & "よろしいですか？", "開始の確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then conver_List_Items = Nothing : Exit Sub
 
             End If
         End If

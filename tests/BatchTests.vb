@@ -57,6 +57,35 @@ Public Class BatchTests
     End Sub
 
     <Fact>
+    Public Sub J10_a_missing_output_folder_gives_a_message_and_the_folder_dialog_before_the_list()
+        Dim outDir = SettingsWithList(MakeImage("open.png", 300, 500, Color.Red), MakeImage("listed.png", 300, 500, Color.Red))
+        WithForm1(Sub(f)
+                      Output_Path = IO.Path.Combine(outDir, "gone")
+                      Reply(DialogResult.OK)
+                      Answer("DialogForm", Sub(d) d.Close())
+                      f.現在同じ条件ToolStripMenuItem.PerformClick()
+                  End Sub)
+        Assert.Equal(2, Shown.Count)
+        Assert.Equal("MessageBoxForm:出力先の指定が不正", Shown(0))
+        Assert.StartsWith("DialogForm:", Shown(1))
+    End Sub
+
+    <Fact>
+    Public Sub J10_answering_no_to_the_start_and_then_closing_the_list_runs_no_batch()
+        Dim outDir = SettingsWithList(MakeImage("open.png", 300, 500, Color.Red), MakeImage("listed.png", 300, 500, Color.Red))
+        WithForm1(Sub(f)
+                      Answer("frmListUpDlg", Sub(d)
+                                                 Reply(DialogResult.No)
+                                                 CType(d, frmListUpDlg).Button3.PerformClick()
+                                                 d.Close()
+                                             End Sub)
+                      f.現在同じ条件ToolStripMenuItem.PerformClick()
+                  End Sub)
+        Assert.Empty(IO.Directory.GetFiles(outDir))
+        Assert.Equal({"frmListUpDlg", "MessageBoxForm"}, Shown.Select(Function(s) s.Split(":"c)(0)))
+    End Sub
+
+    <Fact>
     Public Sub J10_the_list_dialog_removes_sorts_and_previews_items_and_keeps_the_list_in_the_settings()
         Dim notImage = IO.Path.Combine(IO.Path.GetTempPath(), "part-tests-" & Guid.NewGuid.ToString("N") & "-x.png")
         IO.File.WriteAllText(notImage, "not an image")
@@ -71,10 +100,13 @@ Public Class BatchTests
                       Answer("frmListUpDlg", Sub(d)
                                                  Dim dlg = CType(d, frmListUpDlg)
                                                  dlg.ListBox1.SelectedIndex = 0
-                                                 preview = dlg.PictureBox1.Image.Size
+                                                 Dim first = dlg.PictureBox1.Image
+                                                 preview = first.Size
                                                  dlg.ListBox1.ClearSelected()
                                                  dlg.ListBox1.SelectedIndex = 1
                                                  Assert.Equal(marker, dlg.PictureBox1.Image.Size)
+                                                 ' The next preview disposes the one before it.
+                                                 Assert.Throws(Of ArgumentException)(Function() first.Width)
                                                  Reply(DialogResult.Yes)
                                                  dlg.Button6.PerformClick()
                                                  Reply(DialogResult.Yes)
