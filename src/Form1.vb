@@ -265,6 +265,8 @@ False_GO:
             End If
             Try
                 ' 元画像を取得
+                ' The image held until now is disposed once the new one has been read.
+                Dim Old_Image As System.Drawing.Image = Me.Moto_Image
                 '使用中、ファイルロックさせない為の一工夫
                 Using fs As New System.IO.FileStream(StartPncFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
                     Me.Moto_Image = New System.Drawing.Bitmap(fs)
@@ -272,6 +274,7 @@ False_GO:
                 ' Mono's Bitmap takes a stream that holds no image without an error and fails only
                 ' when the image is used: measuring it here brings that error into this Try.
                 Me.Moto_Image.GetBounds(GraphicsUnit.Pixel)
+                If Old_Image IsNot Nothing Then Old_Image.Dispose()
             Catch ex As Exception
                 ' A file that cannot be read as an image falls back to the open dialog.
                 GoTo Form_Get
@@ -291,11 +294,13 @@ Form_Get:
                 If (openFileDialog1.ShowDialog() = DialogResult.OK) Then
                     Try
                         Moto_FileName = openFileDialog1.FileName
+                        Dim Old_Image As System.Drawing.Image = Me.Moto_Image
                         '使用中、ファイルロックさせない為の一工夫
                         Using fs As New System.IO.FileStream(Moto_FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
                             Me.Moto_Image = New System.Drawing.Bitmap(fs)
                         End Using
                         Me.Moto_Image.GetBounds(GraphicsUnit.Pixel)
+                        If Old_Image IsNot Nothing Then Old_Image.Dispose()
 
                         ' 拡大縮小・表示位置初期化
                         Call Zoom_Span_Syokika_Sub()

@@ -41,8 +41,11 @@ Public Class StartTests
         Dim second = MakeImage("second.png", 200, 100, Color.Blue)
         WithForm1(Sub(f)
                       f.拡大ToolStripMenuItem.PerformClick()
+                      Dim first = CType(GetType(Form1).GetField("Moto_Image", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Image)
                       ChooseFile(second)
                       f.新規作成ToolStripMenuItem.PerformClick()
+                      ' The image opened before is disposed.
+                      Assert.Throws(Of ArgumentException)(Function() first.Width)
                       Assert.Equal(second, Moto_FileName)
                       Assert.Equal(1.0!, zoom_Flg)
                       Assert.Equal(New Size(200, 100), f.PictureBox1.Image.Size)
