@@ -182,18 +182,24 @@ Public Class Form1
                     Me.Height = pic_Height + span_h
 
                     ' Tall presets are enabled only when the working area, less the window chrome,
-                    ' is at least that high. 720×1280, for instance, needs h ≥ 1280.
+                    ' is at least that high. 720×1280, for instance, needs h ≥ 1280; the 800×600
+                    ' preset needs w ≥ 800.
                     Dim w As Integer = Screen.PrimaryScreen.WorkingArea.Width - span_w
                     Dim h As Integer = Screen.PrimaryScreen.WorkingArea.Height - span_h
                     X1280ToolStripMenuItem.Enabled = (h >= 1280)
                     X960ToolStripMenuItem.Enabled = (h >= 960)
                     X854ToolStripMenuItem.Enabled = (h >= 854)
                     X800ToolStripMenuItem.Enabled = (h >= 800)
-                    X600ToolStripMenuItem.Enabled = (w >= 600)
+                    X600ToolStripMenuItem.Enabled = (w >= 800)
                     Call BackGourndImage_Flg_Check_Sub()
                     If IO.File.Exists(BackGourndImage_FileName) Then
                         Try
-                            Me.Panel1.BackgroundImage = New System.Drawing.Bitmap(System.Drawing.Bitmap.FromFile(BackGourndImage_FileName))
+                            ' The file is let go once copied, and the picture it replaces is disposed.
+                            Using bg_Image As System.Drawing.Image = System.Drawing.Bitmap.FromFile(BackGourndImage_FileName)
+                                Dim Old_Image As System.Drawing.Image = Me.Panel1.BackgroundImage
+                                Me.Panel1.BackgroundImage = New System.Drawing.Bitmap(bg_Image)
+                                If Old_Image IsNot Nothing Then Old_Image.Dispose()
+                            End Using
                             ' BackGourndImage_Flg is cast directly to ImageLayout: 0 None, 1 Tile,
                             ' 2 Center, 3 Stretch, 4 Zoom. These match the numbered
                             ' mnuBackGourndImage_Flg items.
@@ -442,8 +448,8 @@ No_Warikomi:
             End Using
             ' Colour-key transparency: pixels inside the chosen range are drawn as transparent
             ' over the bundled background resource, stretched to the zoomed size. SetColorKey
-            ' needs the lower value first, so the two ends are ordered by their packed ARGB
-            ' integer, not channel by channel.
+            ' keys each channel between its low and high value, so the two ends are ordered
+            ' channel by channel.
             If Transparent_Color_Flg = 1 Then
                 Using imgDest As New System.Drawing.Bitmap(My.Resources.下地データ_透過_, New_size.Width, New_size.Height)
                     Using gr2 As Graphics = Graphics.FromImage(imgDest)
@@ -451,11 +457,8 @@ No_Warikomi:
                         Dim attr As New System.Drawing.Imaging.ImageAttributes()
 
                         ' colorの範囲の色を透過先色にする（カラーキー指定）
-                        If (Transparent_Color_End.ToArgb <= Transparent_Color_Start.ToArgb) Then
-                            attr.SetColorKey(Transparent_Color_End, Transparent_Color_Start)
-                        Else
-                            attr.SetColorKey(Transparent_Color_Start, Transparent_Color_End)
-                        End If
+                        attr.SetColorKey(Color.FromArgb(Math.Min(Transparent_Color_Start.R, Transparent_Color_End.R), Math.Min(Transparent_Color_Start.G, Transparent_Color_End.G), Math.Min(Transparent_Color_Start.B, Transparent_Color_End.B)),
+                                         Color.FromArgb(Math.Max(Transparent_Color_Start.R, Transparent_Color_End.R), Math.Max(Transparent_Color_Start.G, Transparent_Color_End.G), Math.Max(Transparent_Color_Start.B, Transparent_Color_End.B)))
 
                         'ImageAttributesを指定して描画
                         gr2.DrawImage(New_size,
@@ -463,6 +466,7 @@ No_Warikomi:
                                          0, 0, New_size.Width(), New_size.Height(),
                                          GraphicsUnit.Pixel,
                                          attr)
+                        attr.Dispose()
 
                     End Using ' Graphics 破棄
                     ' The composite replaces the zoomed image. It is cloned before the Using block
@@ -868,6 +872,7 @@ Ido_Start:
                     g.DrawImage(sr, destRect, srcRect, System.Drawing.GraphicsUnit.Pixel)
                     g.Dispose()
                 End Using
+                sr.Dispose()
                 ' A visible part narrower or shorter than 2 px makes the corner indices negative;
                 ' GetPixel then throws and the Catch returns Span_Color.
                 Dim count As Integer = 0
@@ -1072,7 +1077,7 @@ Return_Col:
                     img_Flip_Flg = CType((img_Flip_Flg Xor &H2), Byte)
                 End If
                 ' 中央座標
-                Dim ws As Integer = (Me.Panel1.ClientRectangle.Height - If(((Me.Panel1.Height - Me.Panel1.ClientRectangle.Height) = 0), span_pw, 0))
+                Dim ws As Integer = (Me.Panel1.ClientRectangle.Height - If(((Me.Panel1.Height - Me.Panel1.ClientRectangle.Height) = 0), span_ph, 0))
                 ws \= 2
                 ' 下端座標
                 Dim ws2 As Integer = (Me.PictureBox1.Top + Me.PictureBox1.Height)
@@ -1302,7 +1307,12 @@ Ken_end:
             If (openFileDialog1.ShowDialog() = DialogResult.OK) Then
                 Try
                     BackGourndImage_FileName = openFileDialog1.FileName
-                    Me.Panel1.BackgroundImage = New System.Drawing.Bitmap(System.Drawing.Bitmap.FromFile(BackGourndImage_FileName))
+                    ' The file is let go once copied, and the picture it replaces is disposed.
+                    Using bg_Image As System.Drawing.Image = System.Drawing.Bitmap.FromFile(BackGourndImage_FileName)
+                        Dim Old_Image As System.Drawing.Image = Me.Panel1.BackgroundImage
+                        Me.Panel1.BackgroundImage = New System.Drawing.Bitmap(bg_Image)
+                        If Old_Image IsNot Nothing Then Old_Image.Dispose()
+                    End Using
                     Me.Panel1.BackgroundImageLayout = CType(BackGourndImage_Flg, System.Windows.Forms.ImageLayout)
                     余白を画像にするToolStripMenuItem.Checked = True
                     背景画像の並べ方ToolStripMenuItem.Enabled = True

@@ -159,8 +159,8 @@ Retry2:
         If ThumbnailImage_Running_Flg Then Exit Sub
         ThumbnailImage_Running_Flg = True
 
+        Dim img_tmp As Image = Nothing
         Try
-            Dim img_tmp As Image
             img_tmp = Capture_Panel1()
 
             If img_tmp Is Nothing Then
@@ -288,6 +288,8 @@ L1:
         Catch ex As Exception
             MessageBox.Show("画像の保存に失敗しました。" & Environment.NewLine & ex.Message, "画像保存の失敗", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+        ' A cancelled dialog or a failed save skips the Dispose above.
+        If img_tmp IsNot Nothing Then img_tmp.Dispose()
         Form1.PictureBox1.Refresh()
         ' Runs after the outer Try, so the guard is released even when saving failed.
         ThumbnailImage_Running_Flg = False
