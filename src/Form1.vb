@@ -1045,17 +1045,17 @@ Return_Col:
         Select Case True
             Case sender.Equals(左に90度ToolStripMenuItem)
                 ' Rotation steps around 0..3: left from 0 wraps to 3, and right from 3 wraps to 0.
-                img_Rotate_Flg = CType(If((img_Rotate_Flg <= 0), 3, (img_Rotate_Flg - 1)), Byte)
+                img_Rotate_Flg = If((img_Rotate_Flg <= 0), 3, (img_Rotate_Flg - 1))
             Case sender.Equals(右に90度ToolStripMenuItem)
-                img_Rotate_Flg = CType(If((img_Rotate_Flg >= 3), 0, (img_Rotate_Flg + 1)), Byte)
+                img_Rotate_Flg = If((img_Rotate_Flg >= 3), 0, (img_Rotate_Flg + 1))
             Case sender.Equals(水平反転ToolStripMenuItem)
                 ' 1ビット目が0なら
                 If ((img_Flip_Flg And &H1) = 0) Then
                     ' 1ビット目を1にする
-                    img_Flip_Flg = CType((img_Flip_Flg Or &H1), Byte)
+                    img_Flip_Flg = img_Flip_Flg Or &H1
                 Else
                     ' 1ビット目を0にする
-                    img_Flip_Flg = CType((img_Flip_Flg Xor &H1), Byte)
+                    img_Flip_Flg = img_Flip_Flg Xor &H1
                 End If
                 ' 中央座標
                 Dim ws As Integer = (Me.Panel1.ClientRectangle.Width - If(((Me.Panel1.Width - Me.Panel1.ClientRectangle.Width) = 0), span_pw, 0))
@@ -1071,10 +1071,10 @@ Return_Col:
                 ' 2ビット目が0なら
                 If ((img_Flip_Flg And &H2) = 0) Then
                     ' 2ビット目を1にする
-                    img_Flip_Flg = CType((img_Flip_Flg Or &H2), Byte)
+                    img_Flip_Flg = img_Flip_Flg Or &H2
                 Else
                     ' 2ビット目を0にする
-                    img_Flip_Flg = CType((img_Flip_Flg Xor &H2), Byte)
+                    img_Flip_Flg = img_Flip_Flg Xor &H2
                 End If
                 ' 中央座標
                 Dim ws As Integer = (Me.Panel1.ClientRectangle.Height - If(((Me.Panel1.Height - Me.Panel1.ClientRectangle.Height) = 0), span_ph, 0))

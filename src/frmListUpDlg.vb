@@ -406,7 +406,7 @@ L0:
         ' conver_List_Items stays Nothing on cancel or with an empty list. It is filled only when
         ' start is chosen with items.
         If conver_List_Items IsNot Nothing Then conver_List_Items.Clear()
-        conver_List_Items = CType(Nothing, ArrayList)
+        conver_List_Items = Nothing
 
         If sender.Equals(Button3) OrElse sender.Equals(ＯＫToolStripMenuItem) Then
             If ListBox1.Items.Count > 0 Then
