@@ -1015,7 +1015,7 @@ Return_Col:
         Application.DoEvents()
         Call Control_Height()
     End Sub
-    Private Sub 設定リセットToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 設定リセットToolStripMenuItem.Click
+    Private Sub 設定リセットToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 設定リセットToolStripMenuItem.Click
         ' 確認
         If (MessageBox.Show("各設定を、すべてリセットしますか？", "リセットの確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes) Then
             '拡大縮小・明るさ設定の初期化

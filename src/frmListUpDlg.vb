@@ -1,12 +1,12 @@
 Public Class frmListUpDlg
 
 
-    Private Sub Form1_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmListUpDlg_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         MyBase.Dispose()
         Me.DestroyHandle()
     End Sub
 
-    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmListUpDlg_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' The pending drop timer is stopped so its Tick cannot run against controls disposed
         ' below.
         If D_D_Timer IsNot Nothing Then
@@ -34,7 +34,7 @@ Public Class frmListUpDlg
     End Sub
 
 
-    Private Sub Form1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
+    Private Sub frmListUpDlg_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
         Try
             Dim list_drop_files() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
 
@@ -118,7 +118,7 @@ Public Class frmListUpDlg
 
     End Sub
 
-    Private Sub Form1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter
+    Private Sub frmListUpDlg_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter
         On Error GoTo L0
         ' Any error while probing the data ends at L0 and refuses the drop.
         If e.Data.GetDataPresent(DataFormats.FileDrop) AndAlso Me.Enabled Then
@@ -143,7 +143,7 @@ L0:
     Private D_D_GetString() As String = Nothing
     Private D_D_Timer As Timer = Nothing
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmListUpDlg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim i As Integer
 
@@ -246,7 +246,7 @@ L0:
         End Try
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
         Using ofd As New OpenFileDialog
 
@@ -332,7 +332,7 @@ L0:
         End If
     End Sub
 
-    Private Sub Button2_Click_1(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Using fbd As New FolderBrowserDialog
 
             fbd.Description = "画像一覧を作成するフォルダを指定してください。"
@@ -400,7 +400,7 @@ L0:
 
     End Sub
 
-    Private Sub Button3_Click_1(sender As Object, e As EventArgs) Handles Button3.Click, Button5.Click, ＯＫToolStripMenuItem.Click, キャンセルToolStripMenuItem.Click
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click, Button5.Click, ＯＫToolStripMenuItem.Click, キャンセルToolStripMenuItem.Click
 
 
         ' conver_List_Items stays Nothing on cancel or with an empty list. It is filled only when
