@@ -9,11 +9,11 @@ Module mod画像取得
 
     'コントロールのサイズを記録しておく変数宣言
     Public span_w As Integer = 16
+    Public span_h As Integer = 16
     ''' <summary>
     ''' span_pw and span_ph size the right and bottom border strips. They are subtracted from the
     ''' client size on a side whose outer and client sizes are equal.
     ''' </summary>
-    Public span_h As Integer = 16
     Public span_pw As Integer = 16
     Public span_ph As Integer = 16
 
@@ -22,8 +22,8 @@ Module mod画像取得
     Private Const SaveFileCName As String = "_convert"
 
     ''' <summary>
-    ''' Re-entry guard for Save_Image_Sub, because the DoEvents calls during a save can start
-    ''' another save.
+    ''' Re-entry guard for ThumbnailImage_Get and Save_Image_Sub, because the DoEvents calls during
+    ''' a redraw or a save can start another one.
     ''' </summary>
     Public ThumbnailImage_Running_Flg As Boolean = False
     ''' <summary>
