@@ -5,7 +5,7 @@ Public Class AdjustTests
     End Function
 
     <Fact>
-    Public Sub J4_brightness_and_contrast_change_the_picture_and_their_resets_undo_them()
+    Public Sub brightness_and_contrast_change_the_picture_and_their_resets_undo_them()
         FreshSettings(MakeImage("adjust.png", 100, 100, Color.FromArgb(200, 200, 200)))
         WithForm1(Sub(f)
                       For i = 1 To 10
@@ -26,7 +26,7 @@ Public Class AdjustTests
     End Sub
 
     <Fact>
-    Public Sub J4_darkening_and_more_contrast_keep_a_channel_at_0_at_0()
+    Public Sub darkening_and_more_contrast_keep_a_channel_at_0_at_0()
         FreshSettings(MakeImage("green.png", 100, 100, Color.FromArgb(0, 128, 0)))
         WithForm1(Sub(f)
                       f.画像を暗くするToolStripMenuItem.PerformClick()
@@ -41,7 +41,7 @@ Public Class AdjustTests
     End Sub
 
     <Fact>
-    Public Sub J4_rotation_and_flip_turn_the_picture_and_the_full_reset_undoes_them()
+    Public Sub rotation_and_flip_turn_the_picture_and_the_full_reset_undoes_them()
         FreshSettings(MakeImage("turn.png", 300, 500, Color.Red, New Rectangle(150, 0, 150, 500)))
         WithForm1(Sub(f)
                       ' The menu that holds these items fits the default frame's menu bar.

@@ -16,7 +16,7 @@ Public Class BatchTests
     End Sub
 
     <Fact>
-    Public Sub J10_a_batch_saves_every_listed_image_and_the_open_one_with_the_current_frame_and_zoom()
+    Public Sub a_batch_saves_every_listed_image_and_the_open_one_with_the_current_frame_and_zoom()
         Dim open = MakeImage("open.png", 300, 500, Color.Red)
         Dim green = MakeImage("green.png", 300, 500, Color.Green), blue = MakeImage("blue.png", 300, 500, Color.Blue)
         Dim outDir = SettingsWithList(open, green, blue)
@@ -42,7 +42,7 @@ Public Class BatchTests
     End Sub
 
     <Fact>
-    Public Sub J10_cancel_stops_the_batch_after_the_current_file()
+    Public Sub cancel_stops_the_batch_after_the_current_file()
         Dim listed = Enumerable.Range(1, 4).Select(Function(i) MakeImage("batch" & i & ".png", 300, 500, Color.Red)).ToArray()
         Dim outDir = SettingsWithList(MakeImage("open.png", 300, 500, Color.Red), listed)
         WithForm1(Sub(f)
@@ -57,7 +57,7 @@ Public Class BatchTests
     End Sub
 
     <Fact>
-    Public Sub J10_a_missing_output_folder_gives_a_message_and_the_folder_dialog_before_the_list()
+    Public Sub a_missing_output_folder_gives_a_message_and_the_folder_dialog_before_the_list()
         Dim outDir = SettingsWithList(MakeImage("open.png", 300, 500, Color.Red), MakeImage("listed.png", 300, 500, Color.Red))
         WithForm1(Sub(f)
                       Output_Path = IO.Path.Combine(outDir, "gone")
@@ -71,7 +71,7 @@ Public Class BatchTests
     End Sub
 
     <Fact>
-    Public Sub J10_answering_no_to_the_start_and_then_closing_the_list_runs_no_batch()
+    Public Sub answering_no_to_the_start_and_then_closing_the_list_runs_no_batch()
         Dim outDir = SettingsWithList(MakeImage("open.png", 300, 500, Color.Red), MakeImage("listed.png", 300, 500, Color.Red))
         WithForm1(Sub(f)
                       Answer("frmListUpDlg", Sub(d)
@@ -86,7 +86,7 @@ Public Class BatchTests
     End Sub
 
     <Fact>
-    Public Sub J10_the_list_dialog_removes_sorts_and_previews_items_and_keeps_the_list_in_the_settings()
+    Public Sub the_list_dialog_removes_sorts_and_previews_items_and_keeps_the_list_in_the_settings()
         Dim notImage = IO.Path.Combine(IO.Path.GetTempPath(), "part-tests-" & Guid.NewGuid.ToString("N") & "-x.png")
         IO.File.WriteAllText(notImage, "not an image")
         Dim c = MakeImage("c.png", 30, 50, Color.Red), a = MakeImage("a.png", 30, 50, Color.Red)

@@ -1,7 +1,7 @@
 Public Class FrameTests
 
     <Fact>
-    Public Sub J2_a_preset_and_the_swap_make_the_crop_that_size()
+    Public Sub a_preset_and_the_swap_make_the_crop_that_size()
         FreshSettings(MakeImage("frame.png", 300, 500, Color.Red))
         WithForm1(Sub(f)
                       f.X600ToolStripMenuItem.PerformClick()
@@ -14,7 +14,7 @@ Public Class FrameTests
     End Sub
 
     <Fact>
-    Public Sub J2_a_typed_width_sets_the_crop_and_text_that_is_no_number_or_zero_changes_nothing()
+    Public Sub a_typed_width_sets_the_crop_and_text_that_is_no_number_or_zero_changes_nothing()
         FreshSettings(MakeImage("frame.png", 300, 500, Color.Red))
         WithForm1(Sub(f)
                       Typing("320")

@@ -1,7 +1,7 @@
 Public Class MarginTests
 
     <Fact>
-    Public Sub J5_auto_margin_colour_is_the_average_of_the_shown_image_corners()
+    Public Sub auto_margin_colour_is_the_average_of_the_shown_image_corners()
         FreshSettings(MakeImage("margin.png", 100, 100, Color.Green))
         WithForm1(Sub(f)
                       f.余白の色を自動設定ToolStripMenuItem.PerformClick()
@@ -11,7 +11,7 @@ Public Class MarginTests
     End Sub
 
     <Fact>
-    Public Sub J5_margin_colour_from_the_image_takes_the_clicked_pixel_and_a_right_click_cancels()
+    Public Sub margin_colour_from_the_image_takes_the_clicked_pixel_and_a_right_click_cancels()
         FreshSettings(MakeImage("margin.png", 100, 100, Color.Green))
         WithForm1(Sub(f)
                       Dim click = Sub(button As MouseButtons)
@@ -33,7 +33,7 @@ Public Class MarginTests
     End Sub
 
     <Fact>
-    Public Sub J5_a_background_image_fills_the_margin_with_the_chosen_layout_until_it_is_turned_off()
+    Public Sub a_background_image_fills_the_margin_with_the_chosen_layout_until_it_is_turned_off()
         FreshSettings(MakeImage("margin.png", 100, 100, Color.Green))
         Dim background = MakeImage("background.png", 20, 20, Color.Yellow)
         WithForm1(Sub(f)

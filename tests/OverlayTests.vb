@@ -1,7 +1,7 @@
 Public Class OverlayTests
 
     <Fact>
-    Public Sub J6_pixels_in_the_chosen_range_show_the_overlay_picture_and_the_others_keep_their_colour()
+    Public Sub pixels_in_the_chosen_range_show_the_overlay_picture_and_the_others_keep_their_colour()
         FreshSettings(MakeImage("overlay.png", 100, 100, Color.Red, New Rectangle(50, 0, 50, 100)))
         Dim overlay As Color
         Using placeholder = Global.画像を部分的に切り抜くソフト.My.Resources.下地データ_透過_

@@ -1,7 +1,7 @@
 Public Class PlaceTests
 
     <Fact>
-    Public Sub J3_zoom_and_margin_items_scale_and_move_the_image()
+    Public Sub zoom_and_margin_items_scale_and_move_the_image()
         FreshSettings(MakeImage("place.png", 300, 500, Color.Red))
         WithForm1(Sub(f)
                       f.拡大ToolStripMenuItem.PerformClick()
@@ -17,7 +17,7 @@ Public Class PlaceTests
     End Sub
 
     <Fact>
-    Public Sub J3_a_typed_zoom_scales_the_image_and_one_outside_the_range_or_no_number_changes_nothing()
+    Public Sub a_typed_zoom_scales_the_image_and_one_outside_the_range_or_no_number_changes_nothing()
         FreshSettings(MakeImage("place.png", 300, 500, Color.Red))
         WithForm1(Sub(f)
                       Typing("0.5")
@@ -34,7 +34,7 @@ Public Class PlaceTests
     End Sub
 
     <Fact>
-    Public Sub J3_a_small_image_zoomed_down_to_0_01_keeps_one_pixel_and_zooms_back()
+    Public Sub a_small_image_zoomed_down_to_0_01_keeps_one_pixel_and_zooms_back()
         FreshSettings(MakeImage("small.png", 20, 20, Color.Red))
         WithForm1(Sub(f)
                       Typing("0.01")

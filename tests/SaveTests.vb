@@ -14,7 +14,7 @@ Public Class SaveTests
     End Function
 
     <Fact>
-    Public Sub J7_get_image_saves_what_the_frame_shows_and_numbers_a_name_that_exists()
+    Public Sub get_image_saves_what_the_frame_shows_and_numbers_a_name_that_exists()
         Dim image = MarkedImage()
         Dim outDir = FreshSettings(image)
         WithForm1(Sub(f)
@@ -35,7 +35,7 @@ Public Class SaveTests
     End Sub
 
     <Fact>
-    Public Sub J7_a_missing_output_folder_gives_a_message_and_the_folder_dialog_and_saves_nothing()
+    Public Sub a_missing_output_folder_gives_a_message_and_the_folder_dialog_and_saves_nothing()
         Dim outDir = FreshSettings(MarkedImage())
         WithForm1(Sub(f)
                       Output_Path = IO.Path.Combine(outDir, "gone")
@@ -49,7 +49,7 @@ Public Class SaveTests
     End Sub
 
     <Fact>
-    Public Sub J8_save_as_writes_the_format_of_the_chosen_filter()
+    Public Sub save_as_writes_the_format_of_the_chosen_filter()
         Dim outDir = FreshSettings(MarkedImage())
         WithForm1(Sub(f)
                       ChooseFile(IO.Path.Combine(outDir, "named.jpg"), 2)
@@ -62,7 +62,7 @@ Public Class SaveTests
     End Sub
 
     <Fact>
-    Public Sub J9_output_format_quality_and_the_prompt_setting_apply_to_the_next_save()
+    Public Sub output_format_quality_and_the_prompt_setting_apply_to_the_next_save()
         Dim image = MarkedImage()
         Dim outDir = FreshSettings(image)
         WithForm1(Sub(f)

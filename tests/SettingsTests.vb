@@ -1,7 +1,7 @@
 Public Class SettingsTests
 
     <Fact>
-    Public Sub J11_closing_saves_every_setting_and_the_next_start_restores_them()
+    Public Sub closing_saves_every_setting_and_the_next_start_restores_them()
         FreshSettings(MakeImage("settings.png", 300, 500, Color.Red))
         WithForm1(Sub(f)
                       f.X480ToolStripMenuItem.PerformClick()
@@ -20,7 +20,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub J11_a_value_that_does_not_fit_resets_every_setting_and_a_missing_one_takes_its_default()
+    Public Sub a_value_that_does_not_fit_resets_every_setting_and_a_missing_one_takes_its_default()
         FreshSettings(MakeImage("settings.png", 300, 500, Color.Red))
         PutIni("Data", "zoom_Flg", "2", ini_FileName)
         INI_Save_Load(False)
@@ -34,7 +34,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub J11_export_refuses_the_live_file_and_import_takes_only_this_programs_file()
+    Public Sub export_refuses_the_live_file_and_import_takes_only_this_programs_file()
         Dim outDir = FreshSettings(MakeImage("settings.png", 300, 500, Color.Red))
         Dim foreign = IO.Path.Combine(outDir, "foreign.ini"), exported = IO.Path.Combine(outDir, "exported.ini")
         PutIni("ID", "Soft_Name", "other.ini", foreign)

@@ -6,7 +6,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J1_an_image_named_on_the_command_line_opens_in_the_frame()
+    Public Sub an_image_named_on_the_command_line_opens_in_the_frame()
         Dim image = MakeImage("start.png", 300, 500, Color.Red)
         FreshSettings("")
         Dim title = "", status = "", shown As Size
@@ -26,7 +26,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J1_a_file_that_is_no_image_falls_back_to_the_open_dialog_and_cancelling_it_closes_the_program()
+    Public Sub a_file_that_is_no_image_falls_back_to_the_open_dialog_and_cancelling_it_closes_the_program()
         Dim notImage = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".jpg")
         IO.File.WriteAllText(notImage, "not an image")
         FreshSettings(notImage)
@@ -36,7 +36,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J1_new_opens_the_picked_file_and_resets_zoom_and_position()
+    Public Sub new_opens_the_picked_file_and_resets_zoom_and_position()
         FreshSettings(MakeImage("first.png", 300, 500, Color.Red))
         Dim second = MakeImage("second.png", 200, 100, Color.Blue)
         WithForm1(Sub(f)
