@@ -269,19 +269,22 @@ False_GO:
                     End If
                 End If
             End If
+            ' The image held until now is disposed once the new one has been read, and kept when
+            ' the file holds no image.
+            Dim Held_Image As System.Drawing.Image = Me.Moto_Image
             Try
                 ' 元画像を取得
-                ' The image held until now is disposed once the new one has been read.
-                Dim Old_Image As System.Drawing.Image = Me.Moto_Image
                 '使用中、ファイルロックさせない為の一工夫
                 Using fs As New System.IO.FileStream(StartPncFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
                     Me.Moto_Image = New System.Drawing.Bitmap(fs)
                 End Using
                 ' Mono's Bitmap takes a stream that holds no image without an error and fails only
-                ' when the image is used: measuring it here brings that error into this Try.
+                ' when the image is used: measuring it here brings that error into this Try, and the
+                ' Catch puts the image held before back.
                 Me.Moto_Image.GetBounds(GraphicsUnit.Pixel)
-                If Old_Image IsNot Nothing Then Old_Image.Dispose()
+                If Held_Image IsNot Nothing Then Held_Image.Dispose()
             Catch ex As Exception
+                If Me.Moto_Image IsNot Held_Image Then Me.Moto_Image.Dispose() : Me.Moto_Image = Held_Image
                 ' A file that cannot be read as an image falls back to the open dialog.
                 GoTo Form_Get
             End Try
@@ -300,13 +303,13 @@ Form_Get:
                 If (openFileDialog1.ShowDialog() = DialogResult.OK) Then
                     Try
                         Moto_FileName = openFileDialog1.FileName
-                        Dim Old_Image As System.Drawing.Image = Me.Moto_Image
+                        Held_Image = Me.Moto_Image
                         '使用中、ファイルロックさせない為の一工夫
                         Using fs As New System.IO.FileStream(Moto_FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
                             Me.Moto_Image = New System.Drawing.Bitmap(fs)
                         End Using
                         Me.Moto_Image.GetBounds(GraphicsUnit.Pixel)
-                        If Old_Image IsNot Nothing Then Old_Image.Dispose()
+                        If Held_Image IsNot Nothing Then Held_Image.Dispose()
 
                         ' 拡大縮小・表示位置初期化
                         Call Zoom_Span_Syokika_Sub()
@@ -314,6 +317,7 @@ Form_Get:
 
                         GoTo Kijyutu
                     Catch ex As Exception
+                        If Me.Moto_Image IsNot Held_Image Then Me.Moto_Image.Dispose() : Me.Moto_Image = Held_Image
                     End Try
 
                 End If

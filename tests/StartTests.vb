@@ -42,6 +42,13 @@ Public Class StartTests
         WithForm1(Sub(f)
                       f.拡大ToolStripMenuItem.PerformClick()
                       Dim first = CType(GetType(Form1).GetField("Moto_Image", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Image)
+                      ' A picked file that is no image leaves the open image in place.
+                      Dim notImage = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".jpg")
+                      IO.File.WriteAllText(notImage, "not an image")
+                      ChooseFile(notImage)
+                      f.新規作成ToolStripMenuItem.PerformClick()
+                      f.拡大ToolStripMenuItem.PerformClick()
+                      Assert.Equal("240x400 * 1.02", f.Text)
                       ChooseFile(second)
                       f.新規作成ToolStripMenuItem.PerformClick()
                       ' The image opened before is disposed.
