@@ -486,7 +486,11 @@ No_Warikomi:
             ' PictureBox1表示処理
             If (Me.PictureBox1.Image IsNot Nothing) Then Me.PictureBox1.Image.Dispose() : Me.PictureBox1.Image = Nothing
             ' 明るさ・コントラストを調整した画像をPictureBox1に表示
-            Me.PictureBox1.Image = AdjustContrast(AdjustBrightness(CType(New_size.Clone, System.Drawing.Image), Brightness_Value), Contrast_Value)
+            ' libgdiplus (Mono) loses a flip of a bitmap that has been drawn on, as an adjusted one
+            ' has: the flips below work on a clone of it.
+            Using Adjusted_Image As System.Drawing.Image = AdjustContrast(AdjustBrightness(New_size, Brightness_Value), Contrast_Value)
+                Me.PictureBox1.Image = CType(Adjusted_Image.Clone, System.Drawing.Image)
+            End Using
 
             ' 回転処理
             Select Case img_Rotate_Flg

@@ -48,6 +48,9 @@ Public Class AdjustTests
                       Assert.InRange(f.領域指定ToolStripMenuItem.Bounds.Right, 1, f.MenuStrip1.Parent.Width)
                       f.水平反転ToolStripMenuItem.PerformClick()
                       Assert.Equal(Color.Blue.ToArgb, Pixel(f, 10, 10).ToArgb)
+                      ' The flip stays while the contrast is raised.
+                      f.コントラストを上げるToolStripMenuItem.PerformClick()
+                      Assert.Equal(Color.Blue.ToArgb, Pixel(f, 10, 10).ToArgb)
                       f.右に90度ToolStripMenuItem.PerformClick()
                       Assert.Equal(New Size(500, 300), f.PictureBox1.Image.Size)
                       Reply(DialogResult.Yes)
