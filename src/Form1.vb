@@ -451,9 +451,10 @@ No_Warikomi:
                 If gr IsNot Nothing Then gr.Dispose()
             End Using
             ' Colour-key transparency: pixels inside the chosen range are drawn as transparent
-            ' over the bundled background resource, stretched to the zoomed size. SetColorKey
-            ' keys each channel between its low and high value, so the two ends are ordered
-            ' channel by channel.
+            ' over the bundled background resource, stretched to the zoomed size. A pixel is keyed
+            ' when each of R, G and B lies between the two ends' smaller and larger value, as
+            ' Windows' SetColorKey does. The key is applied to the pixels here, because Mono's
+            ' SetColorKey compares the packed colour value instead and keys colours outside the range.
             If Transparent_Color_Flg = 1 Then
                 Using imgDest As New System.Drawing.Bitmap(My.Resources.下地データ_透過_, New_size.Width, New_size.Height)
                     Using gr2 As Graphics = Graphics.FromImage(imgDest)
@@ -461,8 +462,17 @@ No_Warikomi:
                         Dim attr As New System.Drawing.Imaging.ImageAttributes()
 
                         ' colorの範囲の色を透過先色にする（カラーキー指定）
-                        attr.SetColorKey(Color.FromArgb(Math.Min(Transparent_Color_Start.R, Transparent_Color_End.R), Math.Min(Transparent_Color_Start.G, Transparent_Color_End.G), Math.Min(Transparent_Color_Start.B, Transparent_Color_End.B)),
-                                         Color.FromArgb(Math.Max(Transparent_Color_Start.R, Transparent_Color_End.R), Math.Max(Transparent_Color_Start.G, Transparent_Color_End.G), Math.Max(Transparent_Color_Start.B, Transparent_Color_End.B)))
+                        Dim Key_Low As Color = Color.FromArgb(Math.Min(Transparent_Color_Start.R, Transparent_Color_End.R), Math.Min(Transparent_Color_Start.G, Transparent_Color_End.G), Math.Min(Transparent_Color_Start.B, Transparent_Color_End.B))
+                        Dim Key_High As Color = Color.FromArgb(Math.Max(Transparent_Color_Start.R, Transparent_Color_End.R), Math.Max(Transparent_Color_Start.G, Transparent_Color_End.G), Math.Max(Transparent_Color_Start.B, Transparent_Color_End.B))
+                        ' 画素の並びは B, G, R, A
+                        Dim data As System.Drawing.Imaging.BitmapData = New_size.LockBits(New Rectangle(0, 0, New_size.Width, New_size.Height), System.Drawing.Imaging.ImageLockMode.ReadWrite, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
+                        Dim px(data.Stride * data.Height - 1) As Byte
+                        Marshal.Copy(data.Scan0, px, 0, px.Length)
+                        For p As Integer = 0 To px.Length - 4 Step 4
+                            If Key_Low.B <= px(p) AndAlso px(p) <= Key_High.B AndAlso Key_Low.G <= px(p + 1) AndAlso px(p + 1) <= Key_High.G AndAlso Key_Low.R <= px(p + 2) AndAlso px(p + 2) <= Key_High.R Then px(p + 3) = 0
+                        Next
+                        Marshal.Copy(px, 0, data.Scan0, px.Length)
+                        New_size.UnlockBits(data)
 
                         'ImageAttributesを指定して描画
                         gr2.DrawImage(New_size,

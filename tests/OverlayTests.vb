@@ -11,8 +11,10 @@ Public Class OverlayTests
                       Answer("frmColorSelect", Sub(d)
                                                    Dim dlg = CType(d, frmColorSelect)
                                                    dlg.CheckBox1.Checked = True
-                                                   dlg.Button1.BackColor = Color.FromArgb(250, 0, 0)
-                                                   dlg.Button2.BackColor = Color.FromArgb(255, 10, 10)
+                                                   ' Each channel is keyed between its two ends: (0,0,0)-(255,0,100) keys
+                                                   ' red, not blue, whose packed value lies between the ends' values.
+                                                   dlg.Button1.BackColor = Color.FromArgb(255, 0, 0)
+                                                   dlg.Button2.BackColor = Color.FromArgb(0, 0, 100)
                                                    dlg.Button3.PerformClick()
                                                End Sub)
                       f.透過して上乗せするToolStripMenuItem.PerformClick()
